@@ -269,7 +269,10 @@ Public Class frmWSTester
             Dim intInvalid As Integer
             Dim ayTestWS As New VelriZo()
             Dim strErrDetails() As String
-            ' A missing import file throws here and is reported by the outer handler.
+            If Not (ValidateData(False, 0, 0)) Then
+                Me.Cursor = Cursors.Arrow
+                Exit Sub
+            End If
             Dim fs As New FileStream(txtFilename.Text, FileMode.Open)
             Dim ImportContent() As Byte
             Dim tClientCertificate As X509Certificate
