@@ -57,10 +57,17 @@ Public Class frmWSTester
 
             If (blnCallAsync) Then
                 ' The method returns at once and the wait cursor stays until AsyncExportComplete
-                ' resets it. The elapsed time is measured from args(1).
-                ayTestWS.BeginExport(txtUsername.Text, txtPassword.Text, txtClientAbbr.Text, CInt(txtInterfaceID.Text), _
-                    CInt(txtPackageID.Text), chkColumnHeaders.Checked, chkExcludeExported.Checked, chkCreateEmptyExportFile.Checked, _
-                    intQueryID, intExportedRecordLimit, chkMarkExported.Checked, ChkInprogress.Checked, New AsyncCallback(AddressOf AsyncExportComplete), args)
+                ' resets it. The elapsed time is measured from args(1). A GALRAFEN list goes to
+                ' Export_App, as below; EndExport reads either reply, since both have one layout.
+                If TxtGALRAFEN.Text <> "" Then
+                    ayTestWS.BeginExport_App(txtUsername.Text, txtPassword.Text, txtClientAbbr.Text, CInt(txtInterfaceID.Text), _
+                        CInt(txtPackageID.Text), chkColumnHeaders.Checked, chkExcludeExported.Checked, chkCreateEmptyExportFile.Checked, _
+                        TxtGALRAFEN.Text, intExportedRecordLimit, chkMarkExported.Checked, ChkInprogress.Checked, New AsyncCallback(AddressOf AsyncExportComplete), args)
+                Else
+                    ayTestWS.BeginExport(txtUsername.Text, txtPassword.Text, txtClientAbbr.Text, CInt(txtInterfaceID.Text), _
+                        CInt(txtPackageID.Text), chkColumnHeaders.Checked, chkExcludeExported.Checked, chkCreateEmptyExportFile.Checked, _
+                        intQueryID, intExportedRecordLimit, chkMarkExported.Checked, ChkInprogress.Checked, New AsyncCallback(AddressOf AsyncExportComplete), args)
+                End If
             Else
                 ' Timing starts after certificate loading, so only the service call is measured.
                 dtStart = Now

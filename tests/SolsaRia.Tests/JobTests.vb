@@ -60,6 +60,10 @@ Public Class JobTests
             d.Form.chkAsync.Checked = True
             Assert.StartsWith("Exported 3 record(s)", d.Press(d.Form.btnExecute).Single())
             Assert.Equal("1001 1002 1004", d.ExportedIDs())
+            File.Delete(Directory.GetFiles(d.Folder).Single())
+            d.Form.TxtGALRAFEN.Text = "1004,1002"
+            Assert.StartsWith("Exported 2 record(s)", d.Press(d.Form.btnExecute).Single())
+            Assert.Equal("1002 1004", d.ExportedIDs())
         End Using
     End Sub
 
