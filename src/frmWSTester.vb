@@ -237,6 +237,11 @@ Public Class frmWSTester
         frmResults.ShowDialog(Me)
     End Sub
     Public Sub AsyncExportComplete(ByVal ar As IAsyncResult)
+        ' The proxy calls back on a pool thread, so the rest runs on the form's own thread.
+        If Me.InvokeRequired Then
+            Me.BeginInvoke(New AsyncCallback(AddressOf AsyncExportComplete), ar)
+            Exit Sub
+        End If
         Try
             Dim ayTestWS As VelriZo
             Dim blnRetVal As Boolean
@@ -335,6 +340,11 @@ Public Class frmWSTester
     End Sub
 
     Public Sub AsyncImportComplete(ByVal ar As IAsyncResult)
+        ' The proxy calls back on a pool thread, so the rest runs on the form's own thread.
+        If Me.InvokeRequired Then
+            Me.BeginInvoke(New AsyncCallback(AddressOf AsyncImportComplete), ar)
+            Exit Sub
+        End If
         Try
             Dim intValid As Integer
             Dim intInvalid As Integer

@@ -24,6 +24,7 @@ Friend Class FormDriver
         Service.Start()
         Directory.CreateDirectory(Folder)
         UseClientConfiguration()
+        Control.CheckForIllegalCrossThreadCalls = True ' a control used off its own thread then throws
         Form = New frmWSTester
         Form.Show()
         Form.txtWSURL.Text = Url & "VelriZo.asmx"
@@ -88,6 +89,7 @@ Friend Class FormDriver
 
     Public Sub Dispose() Implements IDisposable.Dispose
         closer.Stop()
+        Control.CheckForIllegalCrossThreadCalls = False
         Form.Dispose()
         Service.Stop()
         Directory.Delete(Folder, True)
