@@ -285,7 +285,6 @@ Public Class frmWSTester
                 Me.Cursor = Cursors.Arrow
                 Exit Sub
             End If
-            Dim fs As New FileStream(txtFilename.Text, FileMode.Open)
             Dim ImportContent() As Byte
             Dim tClientCertificate As X509Certificate
             Dim args() As Object
@@ -296,6 +295,8 @@ Public Class frmWSTester
                 tClientCertificate = X509Certificate.CreateFromCertFile(txtCertFilename.Text)
                 ayTestWS.ClientCertificates.Add(tClientCertificate)
             End If
+            ' Opened after the certificate, so a certificate that fails to load leaves no file open.
+            Dim fs As New FileStream(txtFilename.Text, FileMode.Open)
 
             ' ReDim takes an upper bound, so Length - 1 gives exactly Length bytes. A 1000-byte
             ' file gives elements 0 to 999, and an empty file gives an empty array. CInt limits
