@@ -118,8 +118,8 @@ Public Class frmWSTester
     ''' </summary>
     Private Function ValidateData(ByVal blnExport As Boolean, ByRef intQueryID As Integer, ByRef intExpRecLimit As Integer) As Boolean
         Dim blnValue As Boolean
-        Dim AYIDstrin() As String
-        Dim strin As String
+        Dim strIDs() As String
+        Dim strID As String
 
         ' Or, not OrElse, so every check runs. Each failing field shows its own message, and focus
         ' ends on the last failing control.
@@ -143,10 +143,10 @@ Public Class frmWSTester
             If TxtGALRAFEN.Text <> "" Then
                 ' Each comma-separated piece must be numeric. For example, "12,34" passes, while
                 ' "12,,34" yields an empty piece and is rejected.
-                AYIDstrin = Split(TxtGALRAFEN.Text, ",")
-                If AYIDstrin.Length > 0 Then
-                    For Each strin In AYIDstrin
-                        If Not (IsNumeric(strin)) Then
+                strIDs = Split(TxtGALRAFEN.Text, ",")
+                If strIDs.Length > 0 Then
+                    For Each strID In strIDs
+                        If Not (IsNumeric(strID)) Then
                             MsgBox("Invalid GALRAFEN's")
                             Return False
                         End If
