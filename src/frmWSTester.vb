@@ -32,12 +32,12 @@ Public Class frmWSTester
 
             ' Every early exit and error path below must reset the cursor.
             Me.Cursor = Cursors.WaitCursor
-            Dim ayTestWS As New VelriZo()
+            Dim objTestWS As New VelriZo()
             ' AsyncExportComplete reads these back by position: index 0 must be the proxy and
             ' index 1 the start time. Changing the order or size breaks the callback cast and the
             ' timing.
             ReDim args(1)
-            args(0) = ayTestWS
+            args(0) = objTestWS
             args(1) = Now
 
             If Not (ValidateData(True, intQueryID, intExportedRecordLimit)) Then
@@ -47,12 +47,12 @@ Public Class frmWSTester
 
             ' The timeout is in milliseconds, so 3600000 is one hour. It is set only for export,
             ' and import keeps the proxy default.
-            ayTestWS.Timeout = 3600000
-            ayTestWS.Url = txtWSURL.Text
+            objTestWS.Timeout = 3600000
+            objTestWS.Url = txtWSURL.Text
 
             If (chkCertificate.Checked) Then
                 tClientCertificate = X509Certificate.CreateFromCertFile(txtCertFilename.Text)
-                ayTestWS.ClientCertificates.Add(tClientCertificate)
+                objTestWS.ClientCertificates.Add(tClientCertificate)
             End If
 
             If (blnCallAsync) Then
@@ -60,11 +60,11 @@ Public Class frmWSTester
                 ' resets it. The elapsed time is measured from args(1). A GALRAFEN list goes to
                 ' Export_App, as below; EndExport reads either reply, since both have one layout.
                 If TxtGALRAFEN.Text <> "" Then
-                    ayTestWS.BeginExport_App(txtUsername.Text, txtPassword.Text, txtClientAbbr.Text, CInt(txtInterfaceID.Text), _
+                    objTestWS.BeginExport_App(txtUsername.Text, txtPassword.Text, txtClientAbbr.Text, CInt(txtInterfaceID.Text), _
                         CInt(txtPackageID.Text), chkColumnHeaders.Checked, chkExcludeExported.Checked, chkCreateEmptyExportFile.Checked, _
                         TxtGALRAFEN.Text, intExportedRecordLimit, chkMarkExported.Checked, ChkInprogress.Checked, New AsyncCallback(AddressOf AsyncExportComplete), args)
                 Else
-                    ayTestWS.BeginExport(txtUsername.Text, txtPassword.Text, txtClientAbbr.Text, CInt(txtInterfaceID.Text), _
+                    objTestWS.BeginExport(txtUsername.Text, txtPassword.Text, txtClientAbbr.Text, CInt(txtInterfaceID.Text), _
                         CInt(txtPackageID.Text), chkColumnHeaders.Checked, chkExcludeExported.Checked, chkCreateEmptyExportFile.Checked, _
                         intQueryID, intExportedRecordLimit, chkMarkExported.Checked, ChkInprogress.Checked, New AsyncCallback(AddressOf AsyncExportComplete), args)
                 End If
@@ -74,12 +74,12 @@ Public Class frmWSTester
                 ' A non-empty GALRAFEN list switches to Export_App, which takes that text in place
                 ' of the query ID. The query ID is then not sent.
                 If TxtGALRAFEN.Text <> "" Then
-                    blnDoExport = ayTestWS.Export_App(txtUsername.Text, txtPassword.Text, txtClientAbbr.Text, CInt(txtInterfaceID.Text), CInt(txtPackageID.Text), _
+                    blnDoExport = objTestWS.Export_App(txtUsername.Text, txtPassword.Text, txtClientAbbr.Text, CInt(txtInterfaceID.Text), CInt(txtPackageID.Text), _
                                 chkColumnHeaders.Checked, chkExcludeExported.Checked, chkCreateEmptyExportFile.Checked, TxtGALRAFEN.Text, _
                                 intExportedRecordLimit, chkMarkExported.Checked, ChkInprogress.Checked, intExportedRecordCount, ayContent, strErrorDetails)
 
                 Else
-                    blnDoExport = ayTestWS.Export(txtUsername.Text, txtPassword.Text, txtClientAbbr.Text, CInt(txtInterfaceID.Text), CInt(txtPackageID.Text), _
+                    blnDoExport = objTestWS.Export(txtUsername.Text, txtPassword.Text, txtClientAbbr.Text, CInt(txtInterfaceID.Text), CInt(txtPackageID.Text), _
                                     chkColumnHeaders.Checked, chkExcludeExported.Checked, chkCreateEmptyExportFile.Checked, _
                                     intQueryID, intExportedRecordLimit, chkMarkExported.Checked, ChkInprogress.Checked, intExportedRecordCount, ayContent, strErrorDetails)
 
@@ -243,7 +243,7 @@ Public Class frmWSTester
             Exit Sub
         End If
         Try
-            Dim ayTestWS As VelriZo
+            Dim objTestWS As VelriZo
             Dim blnRetVal As Boolean
             Dim intExportedCount As Integer
             Dim ayContent As Byte()
@@ -252,8 +252,8 @@ Public Class frmWSTester
 
             Me.Cursor = Cursors.WaitCursor
 
-            ayTestWS = DirectCast(ar.AsyncState(0), VelriZo)
-            blnRetVal = ayTestWS.EndExport(ar, intExportedCount, ayContent, strErrors)
+            objTestWS = DirectCast(ar.AsyncState(0), VelriZo)
+            blnRetVal = objTestWS.EndExport(ar, intExportedCount, ayContent, strErrors)
             ' The file is written whenever the call succeeds, even with zero records. This differs
             ' from the synchronous path, which checks the empty-file option and the count.
             If blnRetVal Then
@@ -279,7 +279,7 @@ Public Class frmWSTester
             Dim intTotal As Integer
             Dim intValid As Integer
             Dim intInvalid As Integer
-            Dim ayTestWS As New VelriZo()
+            Dim objTestWS As New VelriZo()
             Dim strErrDetails() As String
             If Not (ValidateData(False, 0, 0)) Then
                 Me.Cursor = Cursors.Arrow
@@ -290,10 +290,10 @@ Public Class frmWSTester
             Dim args() As Object
             Dim intBusRulesType As Byte
 
-            ayTestWS.Url = txtWSURL.Text
+            objTestWS.Url = txtWSURL.Text
             If chkCertificate.Checked Then
                 tClientCertificate = X509Certificate.CreateFromCertFile(txtCertFilename.Text)
-                ayTestWS.ClientCertificates.Add(tClientCertificate)
+                objTestWS.ClientCertificates.Add(tClientCertificate)
             End If
             ' Opened after the certificate, so a certificate that fails to load leaves no file open.
             Dim fs As New FileStream(txtFilename.Text, FileMode.Open)
@@ -305,7 +305,7 @@ Public Class frmWSTester
             fs.Read(ImportContent, 0, CInt(fs.Length))
             fs.Close()
             ReDim args(1)
-            args(0) = ayTestWS
+            args(0) = objTestWS
             args(1) = Now
 
             ' Sends 0 for no rules and 1 for rules without emails. Any other state sends 2.
@@ -318,14 +318,14 @@ Public Class frmWSTester
             End If
 
             If blnAsyncCall Then
-                ayTestWS.BeginImport(ImportContent, txtUsername.Text, txtPassword.Text, txtClientAbbr.Text, CInt(txtInterfaceID.Text), _
+                objTestWS.BeginImport(ImportContent, txtUsername.Text, txtPassword.Text, txtClientAbbr.Text, CInt(txtInterfaceID.Text), _
                         CInt(txtPackageID.Text), chkColumnHeaders.Checked, chkImportAsUnSubmit.Checked, intBusRulesType, _
                         New AsyncCallback(AddressOf AsyncImportComplete), args)
             Else
                 Dim dtStartTime As DateTime
                 Try
                     dtStartTime = Now
-                    ShowImportResults(CBool(ayTestWS.Import(ImportContent, txtUsername.Text, txtPassword.Text, txtClientAbbr.Text, CInt(txtInterfaceID.Text), _
+                    ShowImportResults(CBool(objTestWS.Import(ImportContent, txtUsername.Text, txtPassword.Text, txtClientAbbr.Text, CInt(txtInterfaceID.Text), _
                         CInt(txtPackageID.Text), chkColumnHeaders.Checked, chkImportAsUnSubmit.Checked, intBusRulesType, _
                         strErrDetails, intInvalid, intValid, intTotal)), strErrDetails, intInvalid, intValid, intTotal, dtStartTime)
                 Catch excError As Exception
@@ -350,11 +350,11 @@ Public Class frmWSTester
             Dim intValid As Integer
             Dim intInvalid As Integer
             Dim intTotal As Integer
-            Dim ayTestWS As VelriZo
+            Dim objTestWS As VelriZo
             Dim strErrDetails() As String
             Me.Cursor = Cursors.WaitCursor
-            ayTestWS = DirectCast(ar.AsyncState(0), VelriZo)
-            ShowImportResults(CBool(ayTestWS.EndImport(ar, strErrDetails, intValid, intInvalid, intTotal)), strErrDetails, intValid, intInvalid, intTotal, CDate(ar.AsyncState(1)))
+            objTestWS = DirectCast(ar.AsyncState(0), VelriZo)
+            ShowImportResults(CBool(objTestWS.EndImport(ar, strErrDetails, intValid, intInvalid, intTotal)), strErrDetails, intValid, intInvalid, intTotal, CDate(ar.AsyncState(1)))
         Catch excError As Exception
             Me.Cursor = Cursors.Arrow
             MsgBox(excError.ToString)
